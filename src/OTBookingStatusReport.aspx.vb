@@ -1,0 +1,65 @@
+Imports System.Web
+Imports System.Web.Script.Serialization
+Imports System.Web.SessionState
+Imports System.Web.UI.WebControls
+Imports System.Web.UI
+Imports System.Web.UI.HtmlControls
+Imports System.Web.Services
+Imports System.Web.Security
+Imports System.Web.Profile
+Imports System.Reflection
+Imports Cylaza.Mediware.CAS.Domain
+Partial Class Theatre_OTBookingStatusReport
+    Inherits System.Web.UI.Page
+    Implements System.Web.SessionState.IRequiresSessionState
+
+    Dim _genFun As New GenFunction
+    Dim _theaterBLL As New TheaterBLL
+    Protected ReadOnly Property Profile() As DefaultProfile
+        Get
+            ' DirectCast throws InvalidCastException when the profile is not a DefaultProfile,
+            ' rather than returning Nothing.
+            Return DirectCast(Context.Profile, DefaultProfile)
+        End Get
+    End Property
+    Protected ReadOnly Property ApplicationInstance() As ASP.global_asax
+        Get
+            Return DirectCast(Context.ApplicationInstance, ASP.global_asax)
+        End Get
+
+    End Property
+    Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+
+        ' Defaults are set only on first load. Postbacks keep the posted dates and selection.
+        If Not Page.IsPostBack Then
+            Try
+                ' Runs first, so if it throws, the dates and the theatre list stay empty and only
+                ' the error script is shown.
+                _genFun.CheckSession()
+                ' The invariant culture keeps "/" as the separator so the text matches the
+                ' calendar's 'ddmmyyyy' format.
+                txtTo.Value = Date.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+                txtFrom.Value = Date.Now.AddDays(-3).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+
+                LoadTheatres()
+            Catch ex As Exception
+                _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+                _genFun.RunScript(Me, "ShowError('Error','Error On Page Load');", False)
+
+            End Try
+        End If
+    End Sub
+    Private Sub LoadTheatres()
+        Dim dtbTheatres As New DataTable
+        dtbTheatres = _theaterBLL.GetTheatreDetails("")
+        ' Clearing first means a repeat call does not duplicate the theatres.
+        Me.cmbTheatre.Items.Clear()
+        Me.cmbTheatre.DataSource = dtbTheatres
+        Me.cmbTheatre.DataTextField = "THC_DESC"
+        Me.cmbTheatre.DataValueField = "TH_CODE"
+        Me.cmbTheatre.DataBind()
+        ' Inserted after DataBind because binding replaces the items. The entry gets "All" as both
+        ' its text and its value.
+        Me.cmbTheatre.Items.Insert(0, "All")
+    End Sub
+End Class
