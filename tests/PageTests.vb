@@ -1,0 +1,45 @@
+''' <summary>
+''' Uses the OT Booking Status Report on the site that test.sh starts, as a browser does.
+''' </summary>
+Public Class PageTests
+    Private Const PagePath = "/Theatre/OTBookingStatusReport.aspx"
+    Private Shared ReadOnly LogFile As String = IO.Path.Combine(AppContext.BaseDirectory, "../../../../logs/ot.log")
+
+    ''' <summary>A browser of its own, with its own session; signed in through the sign-in stand-in when user is given.</summary>
+    Private Shared Function Browser(Optional user As String = Nothing) As HttpClient
+        Dim client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer}) With {
+            .BaseAddress = New Uri("http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("PORT"), "8080"))}
+        If user IsNot Nothing Then client.GetStringAsync("/stubs/Login.ashx?user=" & user).Wait()
+        Return client
+    End Function
+
+    Private Shared Function LogLength() As Long
+        Return If(IO.File.Exists(LogFile), New IO.FileInfo(LogFile).Length, 0)
+    End Function
+
+    Private Shared Function Day(daysBack As Integer) As String
+        Return Date.Today.AddDays(-daysBack).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+    End Function
+
+    <Fact>
+    Public Sub SignedInPageShowsDefaultDatesAndTheTheatres()
+        Dim html = Browser("nurse").GetStringAsync(PagePath).Result
+
+        Assert.Matches($"id=""txtFrom""[^>]* value=""{Day(3)}""", html)
+        Assert.Matches($"id=""txtTo""[^>]* value=""{Day(0)}""", html)
+        Assert.Contains("id=""chkDetailedReport"" type=""checkbox"" checked=""checked""", html)
+        Dim options = Regex.Matches(html, "<option value=""(.*?)"">(.*?)</option>").Select(Function(m) m.Groups(1).Value & "=" & m.Groups(2).Value)
+        Assert.Equal({"All=All", "OT2=Cardiac Theatre", "OT3=Eye Theatre", "OT1=Main Theatre"}, options)
+    End Sub
+
+    <Fact>
+    Public Sub PageWithoutSignInShowsTheErrorAndLogsIt()
+        Dim before = LogLength()
+        Dim html = Browser().GetStringAsync(PagePath).Result
+
+        Assert.Contains("ShowError('Error','Error On Page Load');", html)
+        Assert.DoesNotContain("<option", html)
+        Assert.DoesNotMatch("id=""txtFrom""[^>]* value=", html)
+        Assert.True(LogLength() > before)
+    End Sub
+End Class
