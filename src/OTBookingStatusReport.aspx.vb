@@ -62,4 +62,20 @@ Partial Class Theatre_OTBookingStatusReport
         ' its text and its value.
         Me.cmbTheatre.Items.Insert(0, "All")
     End Sub
+    ''' <summary>
+    ''' The Show button's rows (column -> value), for From and To as the page shows them (dd/MM/yyyy).
+    ''' </summary>
+    <WebMethod(EnableSession:=True)>
+    Public Shared Function GetBookingStatus(fromDate As String, toDate As String, theatre As String, detailed As Boolean) As List(Of Dictionary(Of String, Object))
+        Dim genFun As New GenFunction
+        Try
+            genFun.CheckSession()
+            Dim culture = System.Globalization.CultureInfo.InvariantCulture
+            Dim table = New TheaterBLL().GetBookingStatus(Date.ParseExact(fromDate, "dd/MM/yyyy", culture), Date.ParseExact(toDate, "dd/MM/yyyy", culture), theatre, detailed)
+            Return table.Rows.Cast(Of DataRow).Select(Function(row) table.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) row(c))).ToList()
+        Catch ex As Exception
+            genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
+        End Try
+    End Function
 End Class
