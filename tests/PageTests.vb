@@ -49,7 +49,7 @@ Public Class PageTests
         Dim before = LogLength()
         Dim html = Browser().GetStringAsync(PagePath).Result
 
-        Assert.Contains("ShowError('Error','Error On Page Load');", html)
+        Assert.Matches("<script type=""text/javascript"">//<!\[CDATA\[\s*ShowError\('Error','Error On Page Load'\);", html)
         Assert.DoesNotContain("<option", html)
         Assert.DoesNotMatch("id=""txtFrom""[^>]* value=", html)
         Assert.True(LogLength() > before)
