@@ -50,8 +50,7 @@ Partial Class Theatre_OTBookingStatusReport
         End If
     End Sub
     Private Sub LoadTheatres()
-        Dim dtbTheatres As New DataTable
-        dtbTheatres = _theaterBLL.GetTheatreDetails("")
+        Dim dtbTheatres As DataTable = _theaterBLL.GetTheatreDetails("")
         ' Clearing first means a repeat call does not duplicate the theatres.
         Me.cmbTheatre.Items.Clear()
         Me.cmbTheatre.DataSource = dtbTheatres
