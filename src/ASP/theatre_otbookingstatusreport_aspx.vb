@@ -117,30 +117,21 @@ Namespace ASP
             CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("class", "LGBorder")
             CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "background-color: rgb(240, 240, 240);width:100%;box-sizing:border-box;padding:6px !important;margin-top:-1px;height:50px;color:Black")
             ctrl.ID = "Patinetoutcontainer"
-            Dim fromText, toText As System.Web.UI.HtmlControls.HtmlInputText
-            Dim theatreSelect As System.Web.UI.HtmlControls.HtmlSelect
-            Dim detailCheck As System.Web.UI.HtmlControls.HtmlInputCheckBox
-            Dim showButton As System.Web.UI.HtmlControls.HtmlInputButton
             ' Children render in the order they are added. The literals carry the table markup
             ' between the inputs, so moving one call moves its control.
             Dim parser As System.Web.UI.IParserAccessor = ctrl
             ' The resource slices run back to back: 0+305=305, 305+556=861, 861+261=1122. They
             ' must stay in step with the string resource read in the constructor.
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 305, True))
-            fromText = __BuildControltxtFrom()
-            parser.AddParsedSubObject(fromText)
+            parser.AddParsedSubObject(__BuildControltxtFrom())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                        <label id=""Label1"">" & vbCrLf & "                        </td>" & vbCrLf & "                        <td>" & vbCrLf & "                            To</label>" & vbCrLf & "                        "))
-            toText = __BuildControltxtTo()
-            parser.AddParsedSubObject(toText)
+            parser.AddParsedSubObject(__BuildControltxtTo())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                    </td>" & vbCrLf & "                    <td style=""font-weight: bold"">" & vbCrLf & "                        <label id=""Label7"">" & vbCrLf & "                            Theatre</label>" & vbCrLf & "                        "))
-            theatreSelect = __BuildControlcmbTheatre()
-            parser.AddParsedSubObject(theatreSelect)
+            parser.AddParsedSubObject(__BuildControlcmbTheatre())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                    </td>" & vbCrLf & "                    <td align=""left"" style=""font-weight: bold"">" & vbCrLf & "                        "))
-            detailCheck = __BuildControlchkDetailedReport()
-            parser.AddParsedSubObject(detailCheck)
+            parser.AddParsedSubObject(__BuildControlchkDetailedReport())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl("<label" & vbCrLf & "                            id=""lblDetail"" for=""chkDetail"">Detailed Report</label>" & vbCrLf & "                    </td>" & vbCrLf & "                    <td>       "))
-            showButton = __BuildControlbtnShow()
-            parser.AddParsedSubObject(showButton)
+            parser.AddParsedSubObject(__BuildControlbtnShow())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(305, 556, True))
             Return ctrl
         End Function
@@ -150,17 +141,13 @@ Namespace ASP
             Dim ctrl As New System.Web.UI.HtmlControls.HtmlForm()
             form1 = ctrl
             ctrl.ID = "form1"
-            Dim scriptManager As System.Web.UI.ScriptManager
-            Dim container As System.Web.UI.HtmlControls.HtmlGenericControl
             Dim parser As System.Web.UI.IParserAccessor = ctrl
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "      "))
             ' The ScriptManager sits inside the server form, which ASP.NET AJAX requires, and
             ' ahead of the rest of the form's content.
-            scriptManager = __BuildControlscripmanager1()
-            parser.AddParsedSubObject(scriptManager)
+            parser.AddParsedSubObject(__BuildControlscripmanager1())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <div id=""SummaryDiv"" style=""width: 100%; box-sizing: border-box; border-style:solid;padding:2px !important"">" & vbCrLf & "        <div class=""TitleDisplay"">" & vbCrLf & "            OT BOOKING STATUS REPORT" & vbCrLf & "        </div>" & vbCrLf & "        "))
-            container = __BuildControlPatinetoutcontainer()
-            parser.AddParsedSubObject(container)
+            parser.AddParsedSubObject(__BuildControlPatinetoutcontainer())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(861, 261, True))
             Return ctrl
         End Function
@@ -170,13 +157,11 @@ Namespace ASP
             ' Culture is initialised before any control is created, so the controls are built
             ' under the request culture.
             InitializeCulture()
-            Dim form As System.Web.UI.HtmlControls.HtmlForm
             Dim parser As System.Web.UI.IParserAccessor = __ctrl
             ' The leading page markup is the slice starting at 1122, which follows the slices used
             ' inside the form.
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1122, 9317, True))
-            form = __BuildControlform1()
-            parser.AddParsedSubObject(form)
+            parser.AddParsedSubObject(__BuildControlform1())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf))
         End Sub
 
